@@ -13,7 +13,7 @@ Module AWS_Module
     Public REQUEST_DR As DataRow
     Public ACCEPT_DR As DataRow
     Public ASSET_DR As DataRow
-    Public DETAIL_DS As DataSet
+    Public DETAIL_DS As New DataSet
     Public DETAIL_DR As DataRow
     Public Developer_Token = "<AWS_SUBSCRIPTION_ID>"
     Public AWS_Search_Service As New com.amazon.webservices.AWSECommerceService

@@ -4,6 +4,7 @@ Module Main
     Public frm_Item_Search As New Item_Search
     Public frm_Items_Search_List As New Items_Search_List
     <STAThread()> Public Sub main()
+        AWS_Search_Service.Url = System.Configuration.ConfigurationManager.AppSettings("AWSECommerceService.Url")
         frm_Main_Menu.ShowDialog()
     End Sub
 End Module
