@@ -11,7 +11,6 @@ Namespace Oracle.DataAccess.Client
         Implements IDisposable
 
         Friend Inner As New NpgsqlConnection
-        Friend Transaction As NpgsqlTransaction
         Private _ConnectionString As String = ""
 
         Public Property ConnectionString As String
@@ -57,8 +56,7 @@ Namespace Oracle.DataAccess.Client
 
         ''' <summary>Later commands on this connection run inside the transaction, as Oracle's do.</summary>
         Public Function BeginTransaction() As OracleTransaction
-            Transaction = Run(Function() Inner.BeginTransaction())
-            Return New OracleTransaction(Me)
+            Return New OracleTransaction(Run(Function() Inner.BeginTransaction()))
         End Function
 
         ''' <summary>Errors from the server reach the caller as OracleException.</summary>
@@ -79,20 +77,18 @@ Namespace Oracle.DataAccess.Client
     End Class
 
     Public Class OracleTransaction
-        Private ReadOnly Connection As OracleConnection
+        Private ReadOnly Inner As NpgsqlTransaction
 
-        Friend Sub New(ByVal connection As OracleConnection)
-            Me.Connection = connection
+        Friend Sub New(ByVal inner As NpgsqlTransaction)
+            Me.Inner = inner
         End Sub
 
         Public Sub Commit()
-            OracleConnection.Run(Sub() Connection.Transaction.Commit())
-            Connection.Transaction = Nothing
+            OracleConnection.Run(Sub() Inner.Commit())
         End Sub
 
         Public Sub Rollback()
-            OracleConnection.Run(Sub() Connection.Transaction.Rollback())
-            Connection.Transaction = Nothing
+            OracleConnection.Run(Sub() Inner.Rollback())
         End Sub
     End Class
 
