@@ -305,6 +305,7 @@ Public Class Purchasing_Request_List
             REQUEST_DS.Tables("request_list").Rows(row_index)("CHECK") = False
             REQUEST_DS.Tables("request_list").Rows(row_index).EndEdit()
         Next
+        Item_List.DataSource = REQUEST_DS.Tables("request_list")
 
     End Sub
 

@@ -281,6 +281,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
             WISH_DS.Tables("wish_list").Rows(i)("CHECK") = False
             WISH_DS.Tables("wish_list").Rows(i).EndEdit()
         Next
+        Item_List.DataSource = WISH_DS.Tables("wish_list")
 
     End Sub
 

@@ -49,6 +49,15 @@ Public Class JobTests
            End Sub)
     End Sub
 
+    ''' <summary>Ticks a row as a user's click does: the grid's current cell moves to its check box.</summary>
+    Private Shared Function ClickCheck(ByVal grid As DataGrid, ByVal table As DataTable, ByVal row As Integer) As String
+        Return Ui(Function()
+                      table.Rows(row)("CHECK") = True
+                      grid.CurrentCell = New DataGridCell(row, 0)
+                      Return CStr(table.Rows(row)("ASIN"))
+                  End Function)
+    End Function
+
     Private Shared Function Status(ByVal bar As StatusBar, ByVal text As String) As Boolean
         Return Ui(Function() bar.Text = text)
     End Function
@@ -241,19 +250,14 @@ Public Class JobTests
         Dim rows As DataTable = Ui(Function() CType(form.Item_List.DataSource, DataTable))
         Assert.Equal(3, rows.Rows.Count)
 
-        Ui(Sub() rows.Rows(0)("CHECK") = True)
-        Dim deleted As String = CStr(rows.Rows(0)("ASIN"))
+        Dim deleted As String = ClickCheck(form.Item_List, rows, 2)
         Click(form.Btn_Item_Delete)
         WaitFor(Function() Status(form.StatusBar1, "欲しいものリストの削除を完了しました"))
         Assert.Equal(2, Sql("select * from wish_list where username = 'requester'").Rows.Count)
         Assert.Empty(Sql("select * from wish_list where username = 'requester' and asin = :p0", deleted).Rows.Cast(Of DataRow))
         Assert.Single(Sql("select * from wish_list where username = 'approver'").Rows.Cast(Of DataRow))
 
-        Dim moved As String = Ui(Function()
-                                     Dim row As DataRow = rows.Select("", "ASIN")(0)
-                                     row("CHECK") = True
-                                     Return CStr(row("ASIN"))
-                                 End Function)
+        Dim moved As String = ClickCheck(form.Item_List, rows, 0)
         Click(form.Btn_Purchasing_Request)
         WaitFor(Function() Status(form.StatusBar1, "購買申請リストへの登録を完了しました"))
         Assert.Equal("Pending", Sql("select status from purchasing_request where username = 'requester' and asin = :p0", moved).Rows(0)("status"))
@@ -271,9 +275,12 @@ Public Class JobTests
         Dim rows As DataTable = Ui(Function() CType(form.Item_List.DataSource, DataTable))
         Assert.Equal({"Pending", "Reject"}, rows.Select("", "ASIN").Select(Function(r) CStr(r("Status"))).ToArray())
 
-        Ui(Sub() rows.Select("ASIN = '4900000028'")(0)("CHECK") = True)
+        Dim deleted As String = ClickCheck(form.Item_List, rows, 1)
         Click(form.Btn_Item_Delete)
-        WaitFor(Function() Sql("select * from purchasing_request where username = 'requester'").Rows.Count = 1)
+        WaitFor(Function() Status(form.StatusBar1, "購入申請リストの削除を完了しました"))
+        ClickCheck(form.Item_List, rows, 0)
+        Assert.Empty(Sql("select * from purchasing_request where username = 'requester' and asin = :p0", deleted).Rows.Cast(Of DataRow))
+        Assert.Single(Sql("select * from purchasing_request where username = 'requester'").Rows.Cast(Of DataRow))
         Assert.Single(Sql("select * from purchasing_request where username = 'approver'").Rows.Cast(Of DataRow))
     End Sub
 
