@@ -35,12 +35,9 @@ Module Harness
     ''' <summary>The program at its Main Menu, logged out, with no other window and no message.</summary>
     Sub Restart()
         Dim unused As Boolean = Started.Value
-        Ui(Sub()
-               For Each other As Form In Application.OpenForms.Cast(Of Form).Reverse().Where(Function(f) f IsNot frm_Main_Menu).ToList()
-                   other.Close()
-               Next
-           End Sub)
-        WaitFor(Function() Ui(Function() Application.OpenForms.Count = 1))
+        For Each other As Form In Ui(Function() Application.OpenForms.Cast(Of Form).Reverse().Where(Function(f) f IsNot frm_Main_Menu).ToList())
+            Close(other)
+        Next
         If Ui(Function() frm_Main_Menu.Logout.Enabled) Then
             Click(frm_Main_Menu.Logout)
             WaitFor(Function() Ui(Function() Not frm_Main_Menu.Logout.Enabled))
@@ -58,10 +55,13 @@ Module Harness
         frm_Main_Menu.Invoke(work)
     End Sub
 
-    ''' <summary>Closes a window and waits until the program has left its dialog.</summary>
+    ''' <summary>
+    ''' Closes a window and waits until the program has left its dialog: a modal loop runs on after its
+    ''' window is gone, and a click that it takes opens the next dialog inside it, which then ends at once.
+    ''' </summary>
     Sub Close(ByVal form As Form)
         Ui(Sub() form.Close())
-        WaitFor(Function() Ui(Function() Not Application.OpenForms.Cast(Of Form).Contains(form)))
+        WaitFor(Function() Ui(Function() Not form.Modal AndAlso Not Application.OpenForms.Cast(Of Form).Contains(form)))
     End Sub
 
     ''' <summary>Clicks without waiting, as the click may open a window that waits for the user.</summary>
