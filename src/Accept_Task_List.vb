@@ -18,7 +18,7 @@ Partial Public Class Accept_Task_List
         Dim strSQL As String
         Dim oda As Oracle.DataAccess.Client.OracleDataAdapter
         Dim intX As Integer
-        Dim aPkey(0) As DataColumn
+        Dim aPkey(1) As DataColumn
 
         ' Fill merges into an existing table, so the old list is dropped first and each load
         ' starts from current database rows.
@@ -33,9 +33,10 @@ Partial Public Class Accept_Task_List
         oda = New Oracle.DataAccess.Client.OracleDataAdapter(strSQL, Database_Module.con)
         oda.Fill(AWS_Module.ACCEPT_DS, "accept_list")
         With AWS_Module.ACCEPT_DS.Tables("accept_list")
-            ' Setting the key throws if two pending requests share an ASIN. The key is also what
-            ' lets rows be told apart by ASIN later.
+            ' The key is the applicant and the ASIN, as in the database, so two users may each
+            ' have a pending request for the same item.
             aPkey(0) = AWS_Module.ACCEPT_DS.Tables("accept_list").Columns("ASIN")
+            aPkey(1) = AWS_Module.ACCEPT_DS.Tables("accept_list").Columns("USERNAME")
             .PrimaryKey = aPkey
         End With
 

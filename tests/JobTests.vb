@@ -211,6 +211,7 @@ Public Class JobTests
 
         Click(list.Btn_Add_WishList)
         Assert.EndsWith("は既に欲しいものリストに登録されています", NextMessage())
+        Assert.EndsWith("は既に欲しいものリストに登録されています", NextMessage())
         Assert.Equal(2, Sql("select * from wish_list where username = 'requester'").Rows.Count)
     End Sub
 
@@ -288,31 +289,37 @@ Public Class JobTests
     Public Sub Approve_AcceptsIntoAssetsRejectsAndKeepsOwnedPending()
         Requested("requester", "Pending", "4900000011", "4900000028", "4900000035")
         Requested("requester", "Accept", "4900000042")
+        Requested("approver", "Pending", "4900000011")
         Sql("insert into assets values ('4900000035', 'owned', 'author', '￥ 1,000', 'maker', '2004-01-01', 'Books', now())")
         LogInAs("approver", "approve")
         Click(frm_Main_Menu.Request_Approve)
         Dim form As Accept_Task_List = OpenForm(Of Accept_Task_List)()
         Dim rows As DataTable = Ui(Function() CType(form.Item_List.DataSource, DataTable))
-        Assert.Equal({"4900000011", "4900000028", "4900000035"}, rows.Select("", "ASIN").Select(Function(r) CStr(r("ASIN"))).ToArray())
+        Assert.Equal({"approver 4900000011", "requester 4900000011", "requester 4900000028", "requester 4900000035"}, Listed(rows))
 
         Ui(Sub()
-               rows.Select("ASIN = '4900000011'")(0)("CHECK") = True
+               rows.Select("ASIN = '4900000011' and USERNAME = 'requester'")(0)("CHECK") = True
                rows.Select("ASIN = '4900000035'")(0)("CHECK") = True
            End Sub)
         Click(form.Btn_Accept)
         Assert.EndsWith("は既に購入しています", NextMessage())
         WaitFor(Function() Status(form.StatusBar1, "購入申請リストの承認を完了しました"))
-        Assert.Equal("Accept", Sql("select status from purchasing_request where asin = '4900000011'").Rows(0)(0))
-        Assert.Equal("Pending", Sql("select status from purchasing_request where asin = '4900000035'").Rows(0)(0))
+        Assert.Equal("Accept", Sql("select status from purchasing_request where username = 'requester' and asin = '4900000011'").Rows(0)(0))
+        Assert.Equal("Pending", Sql("select status from purchasing_request where username = 'approver' and asin = '4900000011'").Rows(0)(0))
+        Assert.Equal("Pending", Sql("select status from purchasing_request where username = 'requester' and asin = '4900000035'").Rows(0)(0))
         Assert.Single(Sql("select * from assets where asin = '4900000011'").Rows.Cast(Of DataRow))
-        WaitFor(Function() Ui(Function() rows.Rows.Count = 2))
+        WaitFor(Function() Ui(Function() rows.Rows.Count = 3))
 
         Ui(Sub() rows.Select("ASIN = '4900000028'")(0)("CHECK") = True)
         Click(form.Btn_Reject)
         WaitFor(Function() Status(form.StatusBar1, "購入申請リストの却下を完了しました"))
-        Assert.Equal("Reject", Sql("select status from purchasing_request where asin = '4900000028'").Rows(0)(0))
-        Assert.Equal({"4900000035"}, Ui(Function() rows.AsEnumerable().Select(Function(r) CStr(r("ASIN"))).ToArray()))
+        Assert.Equal("Reject", Sql("select status from purchasing_request where username = 'requester' and asin = '4900000028'").Rows(0)(0))
+        Assert.Equal({"approver 4900000011", "requester 4900000035"}, Listed(rows))
     End Sub
+
+    Private Shared Function Listed(ByVal rows As DataTable) As String()
+        Return Ui(Function() rows.Select("", "ASIN, USERNAME").Select(Function(r) CStr(r("USERNAME")) & " " & CStr(r("ASIN"))).ToArray())
+    End Function
 
     <Fact>
     Public Sub Assets_ListsEveryAssetWithDetail()
