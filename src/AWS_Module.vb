@@ -38,8 +38,7 @@ Module AWS_Module
     ''' <summary>
     ''' Rebuilds the "Detail" table as Header/Value rows for one ASIN. Which attributes are listed
     ''' depends on the tab selected in Main.frm_Item_Search. It throws when there is no response, no
-    ''' items, or a service error. The empty table is already in place by then, so a caller that
-    ''' shows it after a failure shows no rows.
+    ''' items, or a service error. The empty table is already in place by then.
     ''' </summary>
     Public Sub Set_Item_Detail(ByVal ASIN As String)
 

@@ -144,7 +144,7 @@ Partial Public Class Accept_Task_List
 
     ''' <summary>
     ''' Uses the grid's current row, not the ticked rows. If the lookup fails, the error is shown
-    ''' and the window still opens with whatever DETAIL_DS holds.
+    ''' and no window opens.
     ''' </summary>
     Private Sub Show_Item_Detail(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim aBindingMng As BindingManagerBase = Me.Item_List.BindingContext(Me.Item_List.DataSource, Me.Item_List.DataMember)
@@ -155,6 +155,7 @@ Partial Public Class Accept_Task_List
             Call AWS_Module.Set_Item_Detail(CStr(aRow.Item("ASIN")))
         Catch ex As Exception
             MsgBox(ex.ToString())
+            Exit Sub
         End Try
 
         Dim aDetailForm As New Item_Detail
@@ -174,6 +175,7 @@ Partial Public Class Accept_Task_List
                     Call AWS_Module.Set_Item_Detail(CStr(AWS_Module.ACCEPT_DS.Tables("accept_list").Rows(intX).Item("ASIN")))
                 Catch ex As Exception
                     MsgBox(ex.ToString())
+                    Continue For
                 End Try
 
                 Dim aDetailForm As New Item_Detail

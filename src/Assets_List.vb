@@ -128,9 +128,9 @@ Public Class Assets_List
             Set_Item_Detail(aRow.Item("ASIN"))
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Exit Sub
         End Try
 
-        ' The window opens even after a failed lookup and shows whatever rows the table holds.
         Dim aItem_Detail As New Item_Detail
         aItem_Detail.Show()
         aItem_Detail.Item_Detail_View.DataSource = DETAIL_DS.Tables("Detail")
@@ -150,6 +150,7 @@ Public Class Assets_List
                     Set_Item_Detail(ASSET_DS.Tables("asset_list").Rows(i).Item("ASIN"))
                 Catch ex As Exception
                     MsgBox(ex.ToString)
+                    Continue For
                 End Try
 
                 Dim aItem_Detail As New Item_Detail

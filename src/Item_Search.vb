@@ -24,7 +24,7 @@ Public Class Item_Search
         ' Refresh paints the status text before the search call, which runs on the UI thread.
         StatusBar1.Text = "商品を検索中です"
         Me.Refresh()
-        Book_Request_Generate()
+        If Not Book_Request_Generate() Then Exit Sub
         Try
             Execute_Search()
         Catch ex As Exception
@@ -37,7 +37,7 @@ Public Class Item_Search
     Private Sub Btn_DVD_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_DVD_Search.Click
         StatusBar1.Text = "商品を検索中です"
         Me.Refresh()
-        DVD_Request_Generate()
+        If Not DVD_Request_Generate() Then Exit Sub
         Try
             Execute_Search()
         Catch ex As Exception
@@ -49,7 +49,7 @@ Public Class Item_Search
     Private Sub Btn_CD_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_CD_Search.Click
         StatusBar1.Text = "商品を検索中です"
         Me.Refresh()
-        CD_Request_Generate()
+        If Not CD_Request_Generate() Then Exit Sub
         Try
             Execute_Search()
         Catch ex As Exception
@@ -61,7 +61,7 @@ Public Class Item_Search
     Private Sub Btn_Book_Result_Show_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Book_Result_Show.Click
         StatusBar1.Text = "商品を検索中です"
         Me.Refresh()
-        Book_Request_Generate()
+        If Not Book_Request_Generate() Then Exit Sub
         Try
             Execute_Search()
         Catch ex As Exception
@@ -96,7 +96,7 @@ Public Class Item_Search
     Private Sub Btn_DVD_Result_Show_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_DVD_Result_Show.Click
         StatusBar1.Text = "商品を検索中です"
         Me.Refresh()
-        DVD_Request_Generate()
+        If Not DVD_Request_Generate() Then Exit Sub
         Try
             Execute_Search()
         Catch ex As Exception
@@ -123,7 +123,7 @@ Public Class Item_Search
     Private Sub Btn_CD_Result_Show_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_CD_Result_Show.Click
         StatusBar1.Text = "商品を検索中です"
         Me.Refresh()
-        CD_Request_Generate()
+        If Not CD_Request_Generate() Then Exit Sub
         Try
             Execute_Search()
         Catch ex As Exception
@@ -171,20 +171,22 @@ Public Class Item_Search
         AWS_Item_Search_Request.Author = ""
         AWS_Item_Search_Request.Actor = ""
         AWS_Item_Search_Request.Artist = ""
-        ' With the price box checked but a field left blank, the range falls back to 0 and 99999.
+        ' With the price box checked but a field left blank, the range falls back to 0 and 99999;
+        ' with the box unchecked, no range is sent.
         AWS_Item_Search_Request.MinimumPrice = "0"
         AWS_Item_Search_Request.MaximumPrice = "99999"
 
     End Sub
 
-    Private Sub Book_Request_Generate()
+    Private Function Book_Request_Generate() As Boolean
 
         'エラーチェック
         If Chk_Book_Author.Checked = False And Chk_Book_Keyword.Checked = False _
             And Chk_Book_Price.Checked = False And Chk_Book_Title.Checked = False Then
             ' Style 64 shows the information icon.
             MsgBox("条件は最低でも１つチェックしてください", 64)
-            Exit Sub
+            StatusBar1.Text = "検索条件を入力してください"
+            Return False
         End If
 
         ' The request is reset only after the check passes.
@@ -200,17 +202,22 @@ Public Class Item_Search
             'エラーチェック
             If Txt_BooK_Minimum_Price.Text <> "" Then AWS_Item_Search_Request.MinimumPrice = Txt_BooK_Minimum_Price.Text
             If Txt_Book_Maximum_Price.Text <> "" Then AWS_Item_Search_Request.MaximumPrice = Txt_Book_Maximum_Price.Text
+        Else
+            AWS_Item_Search_Request.MinimumPrice = ""
+            AWS_Item_Search_Request.MaximumPrice = ""
         End If
         If Chk_Book_Title.Checked = True Then AWS_Item_Search_Request.Title = Txt_Book_Title.Text
+        Return True
 
-    End Sub
-    Private Sub DVD_Request_Generate()
+    End Function
+    Private Function DVD_Request_Generate() As Boolean
 
         'エラーチェック
         If Chk_DVD_Keyword.Checked = False And Chk_DVD_Actor.Checked = False _
             And Chk_DVD_Price.Checked = False And Chk_DVD_Title.Checked = False Then
             MsgBox("条件は最低でも１つチェックしてください", 64)
-            Exit Sub
+            StatusBar1.Text = "検索条件を入力してください"
+            Return False
         End If
 
         Request_Initialize()
@@ -222,18 +229,23 @@ Public Class Item_Search
         If Chk_DVD_Price.Checked = True Then
             If Txt_DVD_Minimum_Price.Text <> "" Then AWS_Item_Search_Request.MinimumPrice = Txt_DVD_Minimum_Price.Text
             If Txt_DVD_Maximum_Price.Text <> "" Then AWS_Item_Search_Request.MaximumPrice = Txt_DVD_Maximum_Price.Text
+        Else
+            AWS_Item_Search_Request.MinimumPrice = ""
+            AWS_Item_Search_Request.MaximumPrice = ""
         End If
         If Chk_DVD_Title.Checked = True Then AWS_Item_Search_Request.Title = Txt_DVD_Title.Text
+        Return True
 
-    End Sub
+    End Function
 
-    Private Sub CD_Request_Generate()
+    Private Function CD_Request_Generate() As Boolean
 
         'エラーチェック
         If Chk_CD_Keyword.Checked = False And Chk_CD_Artist.Checked = False _
             And Chk_CD_Price.Checked = False And Chk_CD_Title.Checked = False Then
             MsgBox("条件は最低でも１つチェックしてください", 64)
-            Exit Sub
+            StatusBar1.Text = "検索条件を入力してください"
+            Return False
         End If
 
         Request_Initialize()
@@ -244,10 +256,14 @@ Public Class Item_Search
         If Chk_CD_Price.Checked = True Then
             If Txt_CD_Minimum_Price.Text <> "" Then AWS_Item_Search_Request.MinimumPrice = Txt_CD_Minimum_Price.Text
             If Txt_CD_Maximum_Price.Text <> "" Then AWS_Item_Search_Request.MaximumPrice = Txt_CD_Maximum_Price.Text
+        Else
+            AWS_Item_Search_Request.MinimumPrice = ""
+            AWS_Item_Search_Request.MaximumPrice = ""
         End If
         If Chk_CD_Title.Checked = True Then AWS_Item_Search_Request.Title = Txt_CD_Title.Text
+        Return True
 
-    End Sub
+    End Function
     Private Sub Dataset_Initialise()
 
         ' The earlier "Item" table and its rows are dropped so each list holds only the current
@@ -303,7 +319,15 @@ Public Class Item_Search
         For i As Integer = 1 To CInt(AWS_Search_Result.Items(0).TotalPages)     '総ページ数まで繰り返し
             If i <> 1 Then      '2枚目以降をサーバーから入手
                 AWS_Item_Search_Request.ItemPage = CStr(i)
-                AWS_Search_Result = AWS_Search_Service.ItemSearch(AWS_Item_Search)
+                ' A page is checked as the first one was. If it fails, the error goes to the
+                ' caller, and the status keeps the count of the pages already read.
+                Dim Read_Result As ItemSearchResponse = AWS_Search_Result
+                Try
+                    Execute_Search()
+                Catch
+                    AWS_Search_Result = Read_Result
+                    Throw
+                End Try
             End If
             '1枚目からする
 
@@ -400,7 +424,7 @@ Public Class Item_Search
                         AWS_DR.Item("Title") = AWS_Item.ItemAttributes.Title.ToString
                     End If
                     'もしかしたらNullなのかもしれないのでチェック
-                    If AWS_Item.ItemAttributes.ListPrice.FormattedPrice Is Nothing Then
+                    If AWS_Item.ItemAttributes.ListPrice Is Nothing OrElse AWS_Item.ItemAttributes.ListPrice.FormattedPrice Is Nothing Then
                         AWS_DR.Item("Price") = ""
                     Else
                         AWS_DR.Item("Price") = AWS_Item.ItemAttributes.ListPrice.FormattedPrice.ToString

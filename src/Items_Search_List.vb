@@ -103,9 +103,9 @@ Public Class Items_Search_List
 		' 詳細レコード取得
 			Set_Item_Detail(CStr(DR("ASIN")))
 		Catch ex As Exception
-			' A failed fetch is only reported. The detail form below still opens with whatever
-			' DETAIL_DS holds.
+			' A failed fetch is reported, and no detail form opens.
 			MsgBox(ex.ToString)
+			Exit Sub
 		End Try
 
 		Dim Detail_List As New Item_Detail
@@ -132,6 +132,7 @@ Public Class Items_Search_List
 					Set_Item_Detail(CStr(AWS_DS.Tables("Item").Rows(i)("ASIN")))
 				Catch ex As Exception
 					MsgBox(ex.ToString)
+					Continue For
 				End Try
 
 				Dim Detail_List As New Item_Detail

@@ -153,6 +153,7 @@ Partial Class Main_Menu
         '
         Me.Txt_PassWord.Location = New System.Drawing.Point(104, 40)
         Me.Txt_PassWord.Name = "Txt_PassWord"
+        Me.Txt_PassWord.PasswordChar = Microsoft.VisualBasic.ChrW(42)
         Me.Txt_PassWord.Size = New System.Drawing.Size(184, 19)
         Me.Txt_PassWord.TabIndex = 3
         Me.Txt_PassWord.Text = ""

@@ -120,6 +120,7 @@ Public Class Main_Menu
             Next i
             con.Close()
             con.Dispose()
+            con = New OracleConnection
         Catch
             StatusBar.Text = "システムエラーが発生しました"
             MsgBox("予期しない異常が発生しました", MsgBoxStyle.Critical)
@@ -148,6 +149,7 @@ Public Class Main_Menu
     Private Sub Wish_List_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Wish_List.Click
         Dim FRM_Wish_List As New Wish_List
         FRM_Wish_List.ShowDialog()
+        FRM_Wish_List.Dispose()
     End Sub
 #End Region
 
@@ -155,6 +157,7 @@ Public Class Main_Menu
     Private Sub Request_Satus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Request_Satus.Click
         Dim FRM_Purchasing_Request_List As New Purchasing_Request_List
         FRM_Purchasing_Request_List.ShowDialog()
+        FRM_Purchasing_Request_List.Dispose()
     End Sub
 #End Region
 
@@ -162,6 +165,7 @@ Public Class Main_Menu
     Private Sub Request_Approve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Request_Approve.Click
         Dim FRM_Accept_Task As New Accept_Task_List
         FRM_Accept_Task.ShowDialog()
+        FRM_Accept_Task.Dispose()
     End Sub
 #End Region
 
@@ -169,6 +173,7 @@ Public Class Main_Menu
     Private Sub Assets_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Assets_Search.Click
         Dim FRM_Assets_List As New Assets_List
         FRM_Assets_List.ShowDialog()
+        FRM_Assets_List.Dispose()
     End Sub
 #End Region
 

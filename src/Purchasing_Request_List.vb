@@ -173,6 +173,7 @@ Public Class Purchasing_Request_List
             Set_Item_Detail(CStr(current_row("ASIN")))
         Catch my_exception As Exception
             MsgBox(my_exception.ToString)
+            Exit Sub
         End Try
 
         Dim Item_Detail_Obj As New Item_Detail
@@ -198,6 +199,7 @@ Public Class Purchasing_Request_List
                     Set_Item_Detail(CStr(REQUEST_DS.Tables("request_list").Rows(searcher)("ASIN")))
                 Catch my_exception As Exception
                     MsgBox(my_exception.ToString)
+                    Continue For
                 End Try
 
                 Dim Item_Detail_Obj As New Item_Detail
@@ -287,6 +289,7 @@ Public Class Purchasing_Request_List
         End Try
 
         ' Update実行後の値をDataSetに取得してバインド
+        REQUEST_DS.Clear()
         obj_adapter.Fill(REQUEST_DS, "request_list")
 
         ' The CHECK column normally survives Fill, so this only runs if the table came back

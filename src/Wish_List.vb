@@ -163,13 +163,14 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
         CurRowView = giftCurrencyMng.Current
         CurDataRow = CurRowView.Row
 
-        ' If the lookup fails, the error is shown and the detail window still opens.
+        ' If the lookup fails, the error is shown and no detail window opens.
         Try
             'アイテムの詳細ウィンドウが呼び出される
             Call Set_Item_Detail(CStr(CurDataRow("ASIN")))
 
         Catch ex As Exception
             MsgBox(ex.ToString())
+            Exit Sub
         End Try
 
 
@@ -195,6 +196,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
 
                 Catch ex As Exception
                     MsgBox(ex.ToString())
+                    Continue For
                 End Try
 
                 frm_Item_Detail = New Item_Detail
@@ -267,8 +269,9 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
 
         End Try
 
-        ' No Clear is done first, so this Fill merges by the ASIN key into the rows already in the
-        ' table.
+        ' Clear drops every row, including any still marked Deleted after a rollback, so Fill
+        ' reloads the table purely from the database.
+        WISH_DS.Clear()
         OraDA.Fill(WISH_DS, "wish_list")
 
         'コラム数を調べて必要なら追加
@@ -371,7 +374,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
         Catch ex As System.Data.DBConcurrencyException
 
             Dim Err As System.Data.DBConcurrencyException = ex
-            MsgBox(Err.Row("Title") & "が他のユーザーによって変更されています", MsgBoxStyle.Information)
+            MsgBox(Err.Row("Title", DataRowVersion.Original) & "が他のユーザーによって変更されています", MsgBoxStyle.Information)
             MsgBox("すべての変更は反映されていません", MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation)
             OraTX.Rollback()
             StatusBar1.Text = "購買申請リストの登録中にエラーが発生しました"

@@ -12,16 +12,22 @@ Module Harness
     Public ReadOnly Messages As New ConcurrentQueue(Of String)
     Private ReadOnly Started As New Lazy(Of Boolean)(AddressOf StartProgram)
 
+    ''' <summary>
+    ''' The program's forms are made on its own thread: this thread touches none of them until the Main
+    ''' Menu is shown, as two threads that lay out text at once break Mono's shared font tables.
+    ''' </summary>
     Private Function StartProgram() As Boolean
+        Dim shown As New ManualResetEventSlim
         Dim program As New Thread(Sub()
                                       Dim watcher As New Windows.Forms.Timer With {.Interval = 50}
                                       AddHandler watcher.Tick, AddressOf CloseMessageBoxes
                                       watcher.Start()
+                                      AddHandler frm_Main_Menu.Shown, Sub() shown.Set()
                                       AWS_Example.Main.main()
                                   End Sub) With {.IsBackground = True}
         program.SetApartmentState(ApartmentState.STA)
         program.Start()
-        WaitFor(Function() frm_Main_Menu.IsHandleCreated AndAlso Ui(Function() frm_Main_Menu.Visible))
+        WaitFor(Function() shown.IsSet)
         Return True
     End Function
 

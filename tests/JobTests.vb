@@ -49,9 +49,13 @@ Public Class JobTests
            End Sub)
     End Sub
 
-    ''' <summary>Ticks a row as a user's click does: the grid's current cell moves to its check box.</summary>
+    ''' <summary>
+    ''' Ticks a row as a user's click does: the grid's current cell moves to its check box. It comes from
+    ''' the row's next cell, as Mono's grid empties a check box that is made current again.
+    ''' </summary>
     Private Shared Function ClickCheck(ByVal grid As DataGrid, ByVal table As DataTable, ByVal row As Integer) As String
         Return Ui(Function()
+                      grid.CurrentCell = New DataGridCell(row, 1)
                       table.Rows(row)("CHECK") = True
                       grid.CurrentCell = New DataGridCell(row, 0)
                       Return CStr(table.Rows(row)("ASIN"))
@@ -67,6 +71,7 @@ Public Class JobTests
         Assert.True(Ui(Function() frm_Main_Menu.Txt_UserName.Enabled AndAlso frm_Main_Menu.Txt_PassWord.Enabled AndAlso frm_Main_Menu.File_Menu.Enabled))
         Assert.Equal(New Boolean() {False, False, False, False, False}, MenusEnabled())
         Assert.Equal("ログインしてください", Ui(Function() frm_Main_Menu.StatusBar.Text))
+        Assert.Equal("*"c, Ui(Function() frm_Main_Menu.Txt_PassWord.PasswordChar))
     End Sub
 
     <Fact>
@@ -169,9 +174,11 @@ Public Class JobTests
         Close(list)
 
         Search(frm_Item_Search.DVD_Search, frm_Item_Search.Chk_DVD_Title, frm_Item_Search.Txt_DVD_Title, "夜明け", frm_Item_Search.Btn_DVD_Result_Show)
-        WaitFor(Function() Ui(Function() list.Visible AndAlso AWS_DS.Tables("Item").Rows.Count = 1))
+        WaitFor(Function() Ui(Function() list.Visible AndAlso AWS_DS.Tables("Item").Rows.Count = 2))
         Dim dvd As DataRow = Ui(Function() CType(list.Item_List.DataSource, DataTable).Rows(0))
         Assert.Equal({"監督二", "夜明けの列車", "星空映像", "2003-11-21"}, {dvd("Author"), dvd("Title"), dvd("Manufacturer"), dvd("Release")})
+        Dim unpriced As DataRow = Ui(Function() CType(list.Item_List.DataSource, DataTable).Rows(1))
+        Assert.Equal({"夜明けの列車 特典映像集", ""}, {unpriced("Title"), unpriced("Price")})
         Close(list)
 
         Search(frm_Item_Search.CD_Search, frm_Item_Search.Chk_CD_Keyword, frm_Item_Search.Txt_CD_Keyword, "青空", frm_Item_Search.Btn_CD_Result_Show)
@@ -263,6 +270,23 @@ Public Class JobTests
         WaitFor(Function() Status(form.StatusBar1, "購買申請リストへの登録を完了しました"))
         Assert.Equal("Pending", Sql("select status from purchasing_request where username = 'requester' and asin = :p0", moved).Rows(0)("status"))
         Assert.Single(Sql("select * from wish_list where username = 'requester'").Rows.Cast(Of DataRow))
+
+        ' Rows that another session removed: the change is rolled back and the list shows what is stored.
+        Wish("requester", "4900000042", "4900000059")
+        Sql("delete from wish_list where username = 'requester' and asin = '4900000028'")
+        ClickCheck(form.Item_List, rows, 0)
+        Click(form.Btn_Item_Delete)
+        Assert.Equal("データが他のユーザーによって変更されています", NextMessage())
+        Assert.Equal("すべての変更は反映されていません", NextMessage())
+        WaitFor(Function() Status(form.StatusBar1, "欲しいものリストの削除中にエラーが発生しました") AndAlso Ui(Function() rows.Rows.Count = 2))
+
+        Sql("delete from wish_list where username = 'requester' and asin = '4900000042'")
+        ClickCheck(form.Item_List, rows, Ui(Function() rows.Rows.IndexOf(rows.Rows.Find("4900000042"))))
+        Click(form.Btn_Purchasing_Request)
+        Assert.Equal("title 4900000042が他のユーザーによって変更されています", NextMessage())
+        Assert.Equal("すべての変更は反映されていません", NextMessage())
+        WaitFor(Function() Status(form.StatusBar1, "購買申請リストの登録中にエラーが発生しました"))
+        Assert.Empty(Sql("select * from purchasing_request where asin = '4900000042'").Rows.Cast(Of DataRow))
     End Sub
 
     <Fact>
@@ -283,6 +307,14 @@ Public Class JobTests
         Assert.Empty(Sql("select * from purchasing_request where username = 'requester' and asin = :p0", deleted).Rows.Cast(Of DataRow))
         Assert.Single(Sql("select * from purchasing_request where username = 'requester'").Rows.Cast(Of DataRow))
         Assert.Single(Sql("select * from purchasing_request where username = 'approver'").Rows.Cast(Of DataRow))
+
+        Requested("requester", "Pending", "4900000042")
+        Sql("delete from purchasing_request where username = 'requester' and asin = '4900000011'")
+        Click(form.Btn_Item_Delete)
+        Assert.Equal("データが他のユーザーによって変更されています", NextMessage())
+        Assert.Equal("すべての変更は反映されていません", NextMessage())
+        WaitFor(Function() Status(form.StatusBar1, "購入申請リストの削除中にエラーが発生しました") AndAlso Ui(Function() rows.Rows.Count = 1))
+        Assert.Equal("4900000042", Ui(Function() rows.Rows(0)("ASIN")))
     End Sub
 
     <Fact>
@@ -336,6 +368,8 @@ Public Class JobTests
         Dim detail As Item_Detail = OpenForm(Of Item_Detail)()
         Dim values As DataTable = Ui(Function() CType(detail.Item_Detail_View.DataSource, DataTable))
         Assert.Contains("春の庭", values.AsEnumerable().Select(Function(r) CStr(r("Value"))))
+        Close(form)
+        WaitFor(Function() Ui(Function() form.IsDisposed))
     End Sub
 
 End Class

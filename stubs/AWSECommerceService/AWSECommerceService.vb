@@ -77,8 +77,11 @@ Module AWSECommerceService
             Any(Function(value) value.Value.IndexOf(text, StringComparison.OrdinalIgnoreCase) >= 0)
     End Function
 
+    ''' <summary>An item without a list price passes only a search without a price range.</summary>
     Function InRange(ByVal item As XElement, ByVal minimum As String, ByVal maximum As String) As Boolean
-        Dim amount As Integer = CInt(item.Element("ItemAttributes").Element("ListPrice").Element("Amount"))
+        Dim price As XElement = item.Element("ItemAttributes").Element("ListPrice")
+        If price Is Nothing Then Return minimum = "" AndAlso maximum = ""
+        Dim amount As Integer = CInt(price.Element("Amount"))
         Return (minimum = "" OrElse amount >= CInt(minimum)) AndAlso (maximum = "" OrElse amount <= CInt(maximum))
     End Function
 
