@@ -368,8 +368,6 @@ Public Class JobTests
         Dim detail As Item_Detail = OpenForm(Of Item_Detail)()
         Dim values As DataTable = Ui(Function() CType(detail.Item_Detail_View.DataSource, DataTable))
         Assert.Contains("春の庭", values.AsEnumerable().Select(Function(r) CStr(r("Value"))))
-        Close(form)
-        WaitFor(Function() Ui(Function() form.IsDisposed))
     End Sub
 
 End Class
