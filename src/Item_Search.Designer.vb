@@ -48,7 +48,7 @@ Partial Class Item_Search
     Friend WithEvents Btn_DVD_Result_Show As System.Windows.Forms.Button
     Friend WithEvents Btn_Book_Result_Show As System.Windows.Forms.Button
     Friend WithEvents Btn_CD_Result_Show As System.Windows.Forms.Button
-    Friend WithEvents Txt_BooK_Minimum_Price As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Book_Minimum_Price As System.Windows.Forms.TextBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
@@ -78,7 +78,7 @@ Partial Class Item_Search
         Me.Chk_Book_Price = New System.Windows.Forms.CheckBox
         Me.Label6 = New System.Windows.Forms.Label
         Me.Txt_Book_Maximum_Price = New System.Windows.Forms.TextBox
-        Me.Txt_BooK_Minimum_Price = New System.Windows.Forms.TextBox
+        Me.Txt_Book_Minimum_Price = New System.Windows.Forms.TextBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.Chk_Book_Keyword = New System.Windows.Forms.CheckBox
         Me.Chk_Book_Author = New System.Windows.Forms.CheckBox
@@ -155,7 +155,7 @@ Partial Class Item_Search
         Me.Books_Search.Controls.Add(Me.Chk_Book_Price)
         Me.Books_Search.Controls.Add(Me.Label6)
         Me.Books_Search.Controls.Add(Me.Txt_Book_Maximum_Price)
-        Me.Books_Search.Controls.Add(Me.Txt_BooK_Minimum_Price)
+        Me.Books_Search.Controls.Add(Me.Txt_Book_Minimum_Price)
         Me.Books_Search.Controls.Add(Me.Label5)
         Me.Books_Search.Controls.Add(Me.Chk_Book_Keyword)
         Me.Books_Search.Controls.Add(Me.Chk_Book_Author)
@@ -204,13 +204,13 @@ Partial Class Item_Search
         Me.Txt_Book_Maximum_Price.TabIndex = 9
         Me.Txt_Book_Maximum_Price.Text = ""
         '
-        'Txt_BooK_Minimum_Price
+        'Txt_Book_Minimum_Price
         '
-        Me.Txt_BooK_Minimum_Price.Location = New System.Drawing.Point(112, 80)
-        Me.Txt_BooK_Minimum_Price.Name = "Txt_BooK_Minimum_Price"
-        Me.Txt_BooK_Minimum_Price.Size = New System.Drawing.Size(136, 19)
-        Me.Txt_BooK_Minimum_Price.TabIndex = 8
-        Me.Txt_BooK_Minimum_Price.Text = ""
+        Me.Txt_Book_Minimum_Price.Location = New System.Drawing.Point(112, 80)
+        Me.Txt_Book_Minimum_Price.Name = "Txt_Book_Minimum_Price"
+        Me.Txt_Book_Minimum_Price.Size = New System.Drawing.Size(136, 19)
+        Me.Txt_Book_Minimum_Price.TabIndex = 8
+        Me.Txt_Book_Minimum_Price.Text = ""
         '
         'Label5
         '

@@ -200,7 +200,7 @@ Public Class Item_Search
         If Chk_Book_Keyword.Checked = True Then AWS_Item_Search_Request.Keywords = Txt_Book_Keyword.Text
         If Chk_Book_Price.Checked = True Then
             'エラーチェック
-            If Txt_BooK_Minimum_Price.Text <> "" Then AWS_Item_Search_Request.MinimumPrice = Txt_BooK_Minimum_Price.Text
+            If Txt_Book_Minimum_Price.Text <> "" Then AWS_Item_Search_Request.MinimumPrice = Txt_Book_Minimum_Price.Text
             If Txt_Book_Maximum_Price.Text <> "" Then AWS_Item_Search_Request.MaximumPrice = Txt_Book_Maximum_Price.Text
         Else
             AWS_Item_Search_Request.MinimumPrice = ""

@@ -33,7 +33,7 @@ Partial Class Main_Menu
     Friend WithEvents Wish_List As System.Windows.Forms.MenuItem
     Friend WithEvents Request As System.Windows.Forms.MenuItem
     Friend WithEvents Assets_Search As System.Windows.Forms.MenuItem
-    Friend WithEvents Request_Satus As System.Windows.Forms.MenuItem
+    Friend WithEvents Request_Status As System.Windows.Forms.MenuItem
     Friend WithEvents Request_Approve As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
@@ -45,7 +45,7 @@ Partial Class Main_Menu
         Me.Item_Search = New System.Windows.Forms.MenuItem()
         Me.Wish_List = New System.Windows.Forms.MenuItem()
         Me.Request = New System.Windows.Forms.MenuItem()
-        Me.Request_Satus = New System.Windows.Forms.MenuItem()
+        Me.Request_Status = New System.Windows.Forms.MenuItem()
         Me.MenuItem4 = New System.Windows.Forms.MenuItem()
         Me.Request_Approve = New System.Windows.Forms.MenuItem()
         Me.Assets_Search = New System.Windows.Forms.MenuItem()
@@ -100,13 +100,13 @@ Partial Class Main_Menu
         '
         Me.Request.Enabled = False
         Me.Request.Index = 3
-        Me.Request.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Request_Satus, Me.MenuItem4, Me.Request_Approve})
+        Me.Request.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Request_Status, Me.MenuItem4, Me.Request_Approve})
         Me.Request.Text = "購買申請"
         '
-        'Request_Satus
+        'Request_Status
         '
-        Me.Request_Satus.Index = 0
-        Me.Request_Satus.Text = "申請ステータス"
+        Me.Request_Status.Index = 0
+        Me.Request_Status.Text = "申請ステータス"
         '
         'MenuItem4
         '

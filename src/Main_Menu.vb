@@ -153,8 +153,8 @@ Public Class Main_Menu
     End Sub
 #End Region
 
-#Region "Request_Satus Click"
-    Private Sub Request_Satus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Request_Satus.Click
+#Region "Request_Status Click"
+    Private Sub Request_Status_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Request_Status.Click
         Dim FRM_Purchasing_Request_List As New Purchasing_Request_List
         FRM_Purchasing_Request_List.ShowDialog()
         FRM_Purchasing_Request_List.Dispose()

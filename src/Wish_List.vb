@@ -154,13 +154,13 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub Show_Item_Detail(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim giftCurrencyMng As BindingManagerBase   'データベース検索のための役割
+        Dim CurrencyMng As BindingManagerBase   'データベース検索のための役割
         Dim CurRowView As DataRowView
         Dim CurDataRow As DataRow
         Dim frm_Item_Detail As Item_Detail
 
-        giftCurrencyMng = Item_List.BindingContext(Item_List.DataSource, Item_List.DataMember)
-        CurRowView = giftCurrencyMng.Current
+        CurrencyMng = Item_List.BindingContext(Item_List.DataSource, Item_List.DataMember)
+        CurRowView = CurrencyMng.Current
         CurDataRow = CurRowView.Row
 
         ' If the lookup fails, the error is shown and no detail window opens.

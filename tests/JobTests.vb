@@ -295,7 +295,7 @@ Public Class JobTests
         Requested("requester", "Reject", "4900000028")
         Requested("approver", "Pending", "4900000035")
         LogInAs("requester", "request")
-        Click(frm_Main_Menu.Request_Satus)
+        Click(frm_Main_Menu.Request_Status)
         Dim form As Purchasing_Request_List = OpenForm(Of Purchasing_Request_List)()
         Dim rows As DataTable = Ui(Function() CType(form.Item_List.DataSource, DataTable))
         Assert.Equal({"Pending", "Reject"}, rows.Select("", "ASIN").Select(Function(r) CStr(r("Status"))).ToArray())
