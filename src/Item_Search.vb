@@ -183,8 +183,7 @@ Public Class Item_Search
         'エラーチェック
         If Chk_Book_Author.Checked = False And Chk_Book_Keyword.Checked = False _
             And Chk_Book_Price.Checked = False And Chk_Book_Title.Checked = False Then
-            ' Style 64 shows the information icon.
-            MsgBox("条件は最低でも１つチェックしてください", 64)
+            MsgBox("条件は最低でも１つチェックしてください", MsgBoxStyle.Information)
             StatusBar1.Text = "検索条件を入力してください"
             Return False
         End If
@@ -215,7 +214,7 @@ Public Class Item_Search
         'エラーチェック
         If Chk_DVD_Keyword.Checked = False And Chk_DVD_Actor.Checked = False _
             And Chk_DVD_Price.Checked = False And Chk_DVD_Title.Checked = False Then
-            MsgBox("条件は最低でも１つチェックしてください", 64)
+            MsgBox("条件は最低でも１つチェックしてください", MsgBoxStyle.Information)
             StatusBar1.Text = "検索条件を入力してください"
             Return False
         End If
@@ -243,7 +242,7 @@ Public Class Item_Search
         'エラーチェック
         If Chk_CD_Keyword.Checked = False And Chk_CD_Artist.Checked = False _
             And Chk_CD_Price.Checked = False And Chk_CD_Title.Checked = False Then
-            MsgBox("条件は最低でも１つチェックしてください", 64)
+            MsgBox("条件は最低でも１つチェックしてください", MsgBoxStyle.Information)
             StatusBar1.Text = "検索条件を入力してください"
             Return False
         End If

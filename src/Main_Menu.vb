@@ -34,7 +34,7 @@ Public Class Main_Menu
 
 #Region "Login Button"
     Private Sub Btn_Login_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Login.Click
-        If con.State <> 0 Then
+        If con.State <> ConnectionState.Closed Then
             con.Close()
             con.Dispose()
             con = New OracleConnection
