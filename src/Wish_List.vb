@@ -44,7 +44,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
         SQL = SQL & " where USERNAME = :USERNAME"
 
         OraDA = New OracleDataAdapter(SQL, con)
-        OraDA.SelectCommand.Parameters.Add("USERNAME", CObj(frm_Main_Menu.Txt_UserName.Text))
+        OraDA.SelectCommand.Parameters.Add("USERNAME", frm_Main_Menu.Txt_UserName.Text)
         OraDA.Fill(WISH_DS, "wish_list")
 
         ' ASIN is the key here, so a later Fill into this table merges rows by ASIN instead of
@@ -232,7 +232,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
         SQL = SQL & " where USERNAME = :USERNAME"
 
         OraDA = New OracleDataAdapter(SQL, con)
-        OraDA.SelectCommand.Parameters.Add("USERNAME", CObj(frm_Main_Menu.Txt_UserName.Text))
+        OraDA.SelectCommand.Parameters.Add("USERNAME", frm_Main_Menu.Txt_UserName.Text)
         OraTX = con.BeginTransaction
 
         Try
@@ -247,7 +247,6 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
 
         Catch ex As System.Data.DBConcurrencyException
 
-            Dim Err As System.Data.DBConcurrencyException = ex
             MsgBox("データが他のユーザーによって変更されています", MsgBoxStyle.Information)
             MsgBox("すべての変更は反映されていません", MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation)
             OraTX.Rollback()
@@ -255,8 +254,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
 
         Catch ex As Oracle.DataAccess.Client.OracleException
 
-            Dim Err As OracleException = ex
-            Dim myErrs As OracleErrorCollection = Err.Errors
+            Dim myErrs As OracleErrorCollection = ex.Errors
             Dim j As Integer
 
             For j = 0 To myErrs.Count - 1
@@ -311,7 +309,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
         SQL_1 = SQL_1 & " where USERNAME = :USERNAME"
 
         RequestDA = New OracleDataAdapter(SQL_1, con)
-        RequestDA.SelectCommand.Parameters.Add("USERNAME", CObj(frm_Main_Menu.Txt_UserName.Text))
+        RequestDA.SelectCommand.Parameters.Add("USERNAME", frm_Main_Menu.Txt_UserName.Text)
         RequestDA.Fill(REQUEST_DS, "request_list")
 
         REQUEST_DS.Tables("request_list").PrimaryKey = New DataColumn() {REQUEST_DS.Tables("request_list").Columns("ASIN")}
@@ -352,7 +350,7 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
         SQL_2 = SQL_2 & " where USERNAME = :USERNAME"
 
         WishDA = New OracleDataAdapter(SQL_2, con)
-        WishDA.SelectCommand.Parameters.Add("USERNAME", CObj(frm_Main_Menu.Txt_UserName.Text))
+        WishDA.SelectCommand.Parameters.Add("USERNAME", frm_Main_Menu.Txt_UserName.Text)
         ' Both Updates run under this transaction, so the insert into purchasing_request and the
         ' delete from wish_list commit or roll back together.
         OraTX = con.BeginTransaction
@@ -373,16 +371,14 @@ Public Class Wish_List : Inherits System.Windows.Forms.Form
 
         Catch ex As System.Data.DBConcurrencyException
 
-            Dim Err As System.Data.DBConcurrencyException = ex
-            MsgBox(Err.Row("Title", DataRowVersion.Original) & "が他のユーザーによって変更されています", MsgBoxStyle.Information)
+            MsgBox(ex.Row("Title", DataRowVersion.Original) & "が他のユーザーによって変更されています", MsgBoxStyle.Information)
             MsgBox("すべての変更は反映されていません", MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation)
             OraTX.Rollback()
             StatusBar1.Text = "購買申請リストの登録中にエラーが発生しました"
 
         Catch ex As Oracle.DataAccess.Client.OracleException
 
-            Dim Err As OracleException = ex
-            Dim myErrs As OracleErrorCollection = Err.Errors
+            Dim myErrs As OracleErrorCollection = ex.Errors
             Dim j As Integer
 
             For j = 0 To myErrs.Count - 1
